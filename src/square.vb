@@ -13,14 +13,10 @@ Public Class square
             DISPLAYMINIS = True
             XCLICKED = x
             YCLICKED = y
-            Dim xx As Integer, cx As Int64, cy As Int64, b As PictureBox
+            Dim xx As Integer, cx As Int64, cy As Int64
             ' Anchor is tile 3's left edge less half a gap, at tile 6's vertical middle.
-            b = minis(6).Minipic
-            cy = b.Top + b.Height / 2
-            b = Nothing
-            b = minis(3).Minipic
-            cx = b.Left - (gapee / 2)
-            b = Nothing
+            cy = minis(6).Minipic.Top + minis(6).Minipic.Height / 2
+            cx = minis(3).Minipic.Left - (gapee / 2)
 
 
             DISPLAYMINIS = False
